@@ -16,15 +16,14 @@ Public Class TEXTWR
             SH As New System.IO.StreamReader(ファイルパス, _
                                              System.Text.Encoding.GetEncoding(932)) '//ファイルを開く
         Dim Lines() As String
-        ' The fixed size limits a file to 99999 lines, because "EOF" is stored at Cnt + 1.
+        ' The fixed size limits a file to 100000 lines, because "EOF" is stored at Cnt.
         ReDim Lines(0 To 100000)                                                     '//配列を再定義
         Do While SH.Peek > -1                                                       '//1行ずつ読み取って、配列に代入
             Lines(Cnt) = SH.ReadLine
             Cnt += 1
         Loop
-        ' Callers find the end by "EOF". The slot just before it, after the last line, stays
-        ' Nothing.
-        Lines(Cnt + 1) = "EOF"
+        ' Callers find the end by "EOF", right after the last line.
+        Lines(Cnt) = "EOF"
         SH.Close()           '//ファイルを閉じる
         Return Lines
     End Function
