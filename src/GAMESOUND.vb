@@ -1,8 +1,8 @@
 Public Class GAMESOUND
     Public Declare Function sndPlaySound Lib "winmm.dll" _
     Alias "sndPlaySoundA" (ByVal lpszSoundName As String, _
-     ByVal uFlags As Long) _
-     As Long
+     ByVal uFlags As Integer) _
+     As Integer
 
     Public Const SND_SYNC = &H0
     Public Const SND_ASYNC = &H1

@@ -16,11 +16,12 @@ Public Class TEXTWR
             SH As New System.IO.StreamReader(ファイルパス, _
                                              System.Text.Encoding.GetEncoding(932)) '//ファイルを開く
         Dim Lines() As String
-        ' The fixed size limits a file to 100000 lines, because "EOF" is stored at Cnt.
+        ' Grows when a file is longer, so that "EOF" can always be stored at Cnt.
         ReDim Lines(0 To 100000)                                                     '//配列を再定義
         Do While SH.Peek > -1                                                       '//1行ずつ読み取って、配列に代入
             Lines(Cnt) = SH.ReadLine
             Cnt += 1
+            If Cnt > UBound(Lines) Then ReDim Preserve Lines(Cnt * 2)
         Loop
         ' Callers find the end by "EOF", right after the last line.
         Lines(Cnt) = "EOF"
@@ -30,7 +31,10 @@ Public Class TEXTWR
 
     Public Function csvread(path As String)
         Dim SH As New System.IO.StreamReader(path, System.Text.Encoding.GetEncoding(932))
-        Dim CSV(1000, 1000) As String
+        ' At least 1001 by 1001, more where the file has more lines or a wider row.
+        Dim Rows() As String = System.IO.File.ReadAllLines(path, System.Text.Encoding.GetEncoding(932))
+        Dim CSV(Math.Max(1000, Rows.Length), _
+                Math.Max(1000, Rows.Select(Function(r) Split(r, ",").Length).DefaultIfEmpty().Max())) As String
         Dim SSTR As String, _
             out() As String
         Dim i As Long, _

@@ -50,6 +50,8 @@ Public Class PartTests
         Dim nl = Environment.NewLine
         Assert.Equal(Encoding.GetEncoding(932).GetBytes("日本語" & nl & "かな" & nl), IO.File.ReadAllBytes(file))
         Assert.Equal({"日本語", "かな", "EOF"}, t.Read(file).Take(3))
+        IO.File.WriteAllLines(file, Enumerable.Repeat("a", 100001))
+        Assert.Equal("EOF", t.Read(file)(100001))
     End Sub
 
     <Fact>
@@ -59,6 +61,8 @@ Public Class PartTests
         Dim csv(,) As String = New TEXTWR().csvread(file)
         Assert.Equal({"あ", "い", Nothing, "う", "え", "お", Nothing, Nothing, Nothing},
                      From row In {0, 1, 2} From column In {0, 1, 2} Select csv(row, column))
+        IO.File.WriteAllLines(file, Enumerable.Repeat("a", 1001).Append(String.Join(",", Enumerable.Repeat("b", 1002))))
+        Assert.Equal("b", New TEXTWR().csvread(file)(1001, 1001))
     End Sub
 
     <Fact>
