@@ -8,7 +8,6 @@ Public Class COUNTER
     Private Cnummin As Long
     Private Cnumlower As Long
     Private Cnumhigher As Long
-    Private i As Integer
     '属性宣言
     Property num() As Long
         Get
